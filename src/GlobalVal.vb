@@ -14,6 +14,9 @@ Module GlobalVal
     ''' </summary>
     Public Const BOARD_DEVICE_ID_PATH As String = "E:\CODE\VB\STM32 Active ID.txt"
     Public Const BOARD_DEVICE As String = "SP370"
+    Public Const FLAG_true As Boolean = True
+    Public Const FLAG_false As Boolean = False
+    Public Const CONST_0 As UShort = 0
 
     '#############################################
     '###     FRAME DEFINE

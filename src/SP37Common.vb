@@ -36,6 +36,7 @@ Public Enum SP37CmdMode
     EraseBoardCode  '擦除端口板BootLoader芯片
     ReadALineCodeFromBoard  '从端口板固件中读取一行数据
     WriteALineCodeToBoard   '向端口板固件中写入一行数据
+    ReadHeplerFUN
 End Enum
 
 ''' <summary>
