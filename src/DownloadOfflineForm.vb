@@ -78,7 +78,7 @@ Public Class DownloadOfflineForm
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub AnalysisFlieButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AnalysisFlieButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AnalysisFileButton.Click
 
         SP37FileToListView.File2ListView(Me.FileListView, Me.PathTextBox.Text)
 
