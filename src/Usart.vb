@@ -78,7 +78,7 @@ Module Usart
     Public Function SerialPortWriteAndWaitAskLine(ByVal SerialPort As IO.Ports.SerialPort, ByVal writeStr As String, ByRef readStr As String) As String
         Try
             ' Stale input is discarded so the line read next is the reply to this command.
-            SerialPort.ReadExisting()   'clear buffer
+            SerialPort.DiscardInBuffer()   'clear buffer
             SerialPort.WriteLine(writeStr)   'send data
         Catch err As Exception
             Return err.Message
@@ -100,7 +100,7 @@ Module Usart
     ''' </summary>
     Public Function SerialPortWriteAndWaitAskLine(ByVal SerialPort As IO.Ports.SerialPort, ByVal writeData() As Byte, ByVal count As UInt16, ByRef readStr As String) As String
         Try
-            SerialPort.ReadExisting()   'clear buffer
+            SerialPort.DiscardInBuffer()   'clear buffer
             SerialPort.Write(writeData, 0, count)   'send data
         Catch err As Exception
             Return err.Message
