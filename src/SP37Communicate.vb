@@ -272,7 +272,7 @@ Public Class SP37Communicate
         ShowStr = ShowStr & " "
 
         ' Labels of 24 bytes or more get no dashes.
-        If CmdLengthMAX - Length > 0 Then
+        If Length < CmdLengthMAX Then
             For i = 0 To CmdLengthMAX - Length - 1
                 ShowStr = ShowStr & "-"
             Next
