@@ -131,7 +131,7 @@ Module BoardStandIn
                 Dim words(CRCEnd - FlashStart - 1) As UInt16
                 Array.Copy(Flash, words, words.Length)
                 Dim stored As Integer = Flash(CRCEnd - FlashStart) * 256 + Flash(CRCEnd + 1 - FlashStart)
-                Return If(CRC.CRC_CCITT16(words, &HFFFF, words.Length) = stored, {}, Nothing)
+                Return If(CRC.CRC_CCITT16(words, &HFFFF, words.Length) = stored, New Byte() {}, Nothing)
         End Select
         If Locked Then Return Nothing
         Select Case cmd
