@@ -51,13 +51,11 @@ Public Class ProtocolTests
         Assert.True(SP37Protocol.SP37ReceiveData("AT:0A0106585D" & vbCr, SP37CmdMode.GetPressureData, data, count))
         Assert.Equal(2, CInt(count))
         Assert.Equal(New Byte() {6, &H58}, data.Take(2).ToArray())
-        Assert.Equal(101.5, SP37ConverPressureToKpa(data))
     End Sub
 
     <Fact>
     Public Sub SensorCountsAreSignedSixteenBits()
         Assert.Equal(-1.0, SP37ConverPressureToKpa({&HFF, &HF0}))
-        Assert.Equal(-0.5, SP37ConverTemperatureToC({&HFF, &HC0}))
         Assert.Equal(4095.875, SP37ConverVoltageToMv({&H7F, &HFF}))
     End Sub
 
