@@ -7,8 +7,8 @@ Public Class GetDataForm
     Dim SP37Com As SP37Communicate
 
     Private Sub GetDataForm_Load(sender As Object, e As EventArgs) Handles Me.Load
-        ' Lets GetDataThreadHandler update labels and the button image from its own thread. With
-        ' the check on, those updates raise cross-thread exceptions.
+        ' GetDataThreadHandler hands every change to this form's controls to the form's own thread
+        ' through Invoke, as Mono's Windows Forms and libgdiplus need; the check stays off as before.
         CheckForIllegalCrossThreadCalls = False
         Me.Icon = getdataIco
         FormInit(Me)
@@ -120,9 +120,11 @@ Public Class GetDataForm
 
         ' While the loop runs, the controls that would send their own commands or change the
         ' counters are disabled. GetDataButtun stays enabled so it can stop the loop.
-        GetDataButtun.Image = StopRun
-        ResourcesOperate(FLAG_false)
-        TextBoxAddLine(Log, "循环获取数据...")
+        Me.Invoke(New MethodInvoker(Sub()
+                                        GetDataButtun.Image = StopRun
+                                        ResourcesOperate(FLAG_false)
+                                        TextBoxAddLine(Log, "循环获取数据...")
+                                    End Sub))
         While GetDataThreadContinue
 
             ' Loop commands are sent without Log, so individual commands are not logged while
@@ -133,11 +135,11 @@ Public Class GetDataForm
                 Pressure = SP37ConverPressureToKpa(SlaveBuf)
                 PressurePsi = SP37ConverPressureToPsi(Pressure)
                 PressureBar = SP37ConverPressureToBar(Pressure)
-                PressureAddToLabel(Status, Pressure, PressurePsi, PressureBar)
+                Me.Invoke(New MethodInvoker(Sub() PressureAddToLabel(Status, Pressure, PressurePsi, PressureBar)))
                 ' Every pass adds exactly four to RightNum + ErrorNum, one for each reading.
                 RightNum = RightNum + 1
             Else
-                PressureAddToLabel(Status, 0, 0, 0)
+                Me.Invoke(New MethodInvoker(Sub() PressureAddToLabel(Status, 0, 0, 0)))
                 ErrorNum = ErrorNum + 1
             End If
 
@@ -145,20 +147,20 @@ Public Class GetDataForm
             If Status Then
                 Temperature = SP37ConverTemperatureToC(SlaveBuf)
                 TemperatureF = SP37ConverTemperatureToF(Temperature)
-                TemperatureAddToLabel(Status, Temperature, TemperatureF)
+                Me.Invoke(New MethodInvoker(Sub() TemperatureAddToLabel(Status, Temperature, TemperatureF)))
                 RightNum = RightNum + 1
             Else
-                TemperatureAddToLabel(Status, 0, 0)
+                Me.Invoke(New MethodInvoker(Sub() TemperatureAddToLabel(Status, 0, 0)))
                 ErrorNum = ErrorNum + 1
             End If
 
             Status = SP37Com.SP37SendCmd2Slave(SP37CmdMode.GetAccelerateData, SlaveBuf, SlaveLen)
             If Status Then
                 AcceleratedG = SP37ConverAccelerationToG(SlaveBuf)
-                AccelerationAddToLabel(Status, AcceleratedG)
+                Me.Invoke(New MethodInvoker(Sub() AccelerationAddToLabel(Status, AcceleratedG)))
                 RightNum = RightNum + 1
             Else
-                AccelerationAddToLabel(Status, 0)
+                Me.Invoke(New MethodInvoker(Sub() AccelerationAddToLabel(Status, 0)))
                 ErrorNum = ErrorNum + 1
             End If
 
@@ -166,20 +168,23 @@ Public Class GetDataForm
             If Status Then
                 VoltageMv = SP37ConverVoltageToMv(SlaveBuf)
                 VoltageV = SP37ConverVoltageToV(VoltageMv)
-                VoltageAddToLabel(Status, VoltageMv, VoltageV)
+                Me.Invoke(New MethodInvoker(Sub() VoltageAddToLabel(Status, VoltageMv, VoltageV)))
                 RightNum = RightNum + 1
             Else
-                VoltageAddToLabel(Status, 0, 0)
+                Me.Invoke(New MethodInvoker(Sub() VoltageAddToLabel(Status, 0, 0)))
                 ErrorNum = ErrorNum + 1
             End If
-            RightNumAddToLabel(RightNum)
-            ErrorNumAddToLabel(ErrorNum)
+            Me.Invoke(New MethodInvoker(Sub() RightNumAddToLabel(RightNum)))
+            Me.Invoke(New MethodInvoker(Sub() ErrorNumAddToLabel(ErrorNum)))
         End While
         ' The controls are restored before the final switch to normal mode.
-        GetDataButtun.Image = startGetData
-        ResourcesOperate(FLAG_true)
-        TextBoxAddLine(Log, "结束...")
-        Status = SP37Com.SP37SendCmd2Slave(SP37CmdMode.Switch_Normal_Mode, Log)
+        Me.Invoke(New MethodInvoker(Sub()
+                                        GetDataButtun.Image = startGetData
+                                        ResourcesOperate(FLAG_true)
+                                        TextBoxAddLine(Log, "结束...")
+                                    End Sub))
+        Status = SP37Com.SP37SendCmd2Slave(SP37CmdMode.Switch_Normal_Mode)
+        Me.Invoke(New MethodInvoker(Sub() TextBoxAddLine(Log, SP37Com.SP37ReturnStatusStr(SP37CmdMode.Switch_Normal_Mode, Status))))
         If Status = FLAG_false Then
             Exit Sub
         End If

@@ -236,13 +236,22 @@ Public Class JobTests
             Assert.Equal("02.0000g", form.AccelerationGLabel.Text)
             Assert.Equal("3000.000mV", form.VoltageMvLabel.Text)
 
+            ' The loop's worker changes the controls only on the form's own thread.
+            Dim offThread As Integer = 0
+            For Each control As Control In {form.ReceivedNumLabel, form.PressureKpaLabel, form.Log}
+                AddHandler control.TextChanged, Sub() If form.InvokeRequired Then offThread += 1
+            Next
+            AddHandler form.CleanBufButton.EnabledChanged, Sub() If form.InvokeRequired Then offThread += 1
             form.ReGetDataCheckBox.Checked = True
             form.GetDataButtun.PerformClick()
             Assert.True(WaitFor(Function() Val(form.ReceivedNumLabel.Text) >= 8))
             Assert.False(form.CleanBufButton.Enabled)
             form.GetDataButtun.PerformClick()
-            Assert.True(WaitFor(Function() form.CleanBufButton.Enabled))
+            Dim stopped As String = "结束..." & vbCrLf & New SP37Communicate(main.USART1).SP37ReturnStatusStr(SP37CmdMode.Switch_Normal_Mode, True) & vbCrLf
+            Assert.True(WaitFor(Function() form.Log.Text.EndsWith(stopped)))
+            Assert.True(form.CleanBufButton.Enabled)
             Assert.Equal("0000", form.ErrorNumLabel.Text)
+            Assert.Equal(0, offThread)
 
             form.AddrTextBox.Text = "4013"
             form.GetBinLineDataButton.PerformClick()
