@@ -43,7 +43,9 @@ Module SP37Protocol
         Dim dataLengthByte As UInt16 = 0
         Dim DataMAC_LengthByte As UInt16 = 0
         Dim TotleLength As UInt16 = 0
-        If mode = SP37CmdMode.Download_Line_Data Or SP37CmdMode.ReadHeplerFUN Or mode = SP37CmdMode.DownloadOffline_Config Or mode = SP37CmdMode.GetBinLineData Then
+        ' Every command framed by GetSP37LineData carries the 34-byte payload; the rest carry 1 byte.
+        If mode = SP37CmdMode.Download_Line_Data Or mode = SP37CmdMode.ReadHeplerFUN Or mode = SP37CmdMode.DownloadOffline_Config Or mode = SP37CmdMode.GetBinLineData _
+            Or mode = SP37CmdMode.DownloadOffline_Data Or mode = SP37CmdMode.DownloadOffline_WriteLimitTimes Or mode = SP37CmdMode.WriteALineCodeToBoard Or mode = SP37CmdMode.ReadALineCodeFromBoard Then
             dataLengthByte = 34 'addr(2Byte)+data(32Byte)
         Else
             dataLengthByte = 1

@@ -18,11 +18,11 @@ Public Class ProtocolTests
     Public Sub CommandFrameCarriesHeaderLengthCommandXorAndLineEnd()
         Dim frame(64) As Byte
         Dim length As UInt16 = SP37Protocol.GetSP37CmdData(SP37CmdMode.Erase_Ship, frame)
-        ' With ReadHeplerFUN last in SP37CmdMode, every frame carries the 34-byte payload.
-        Assert.Equal(44, CInt(length))
-        Assert.Equal(New Byte() {&HA5, 3, 4, 5, &H21, 38, SP37CmdMode.Erase_Ship}, frame.Take(7).ToArray())
-        Assert.Equal(CByte(38 Xor SP37CmdMode.Erase_Ship), frame(41))
-        Assert.Equal(New Byte() {&HD, &HA}, frame.Skip(42).Take(2).ToArray())
+        ' A plain command carries one zero data byte.
+        Assert.Equal(11, CInt(length))
+        Assert.Equal(New Byte() {&HA5, 3, 4, 5, &H21, 5, SP37CmdMode.Erase_Ship, 0}, frame.Take(8).ToArray())
+        Assert.Equal(CByte(5 Xor SP37CmdMode.Erase_Ship), frame(8))
+        Assert.Equal(New Byte() {&HD, &HA}, frame.Skip(9).Take(2).ToArray())
     End Sub
 
     <Fact>
