@@ -134,8 +134,8 @@ Module SP37FileToListView
                 msg = False
                 Exit While
             End If
-            ' Record start addresses must lie within 0x4000 to 0x5800.
-            If hex.Address < &H4000 Or hex.Address > &H5800 Then
+            ' Each record must lie within the 192 rows, 0x4000 to 0x57FF.
+            If hex.Address < &H4000 Or hex.Address >= &H5800 Or hex.Address + hex.ByteCount > &H5800 Then
                 MsgBoxInformation("Hex文件地址超限，", "请选择正确的Hex文件！")
                 msg = True
                 GoTo _label

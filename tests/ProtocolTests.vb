@@ -100,7 +100,10 @@ Public Class ProtocolTests
         File.WriteAllText(outside, ":0400100001020304E2" & vbCrLf & ":00000001FF" & vbCrLf)
         Assert.False(SP37FileToListView.File2ListView(list, outside))
         Assert.Equal(0, list.Items.Count)
-        Assert.Equal(2, Answers.Shown)
+        File.WriteAllText(outside, ":1057F8001111111111111111111111111111111191" & vbCrLf & ":00000001FF" & vbCrLf)
+        Assert.False(SP37FileToListView.File2ListView(list, outside))
+        Assert.Equal(0, list.Items.Count)
+        Assert.Equal(3, Answers.Shown)
     End Sub
 
     <Fact>
