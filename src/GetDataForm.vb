@@ -37,8 +37,11 @@ Public Class GetDataForm
         Dim VoltageMv, VoltageV As Double
 
         ' The button is a start/stop toggle. It starts the loop thread when "loop" is ticked and
-        ' no loop is running. It stops a running loop. Otherwise it does a single read.
-        If ReGetDataCheckBox.Checked = True And GetDataThreadContinue = FLAG_false Then
+        ' no loop is running. It stops a running loop. Otherwise it does a single read. While a
+        ' stopped loop still finishes its pass and its switch to normal mode, a click does nothing.
+        If GetDataThreadContinue = FLAG_false AndAlso GetDataThread IsNot Nothing AndAlso GetDataThread.IsAlive Then
+            Exit Sub
+        ElseIf ReGetDataCheckBox.Checked = True And GetDataThreadContinue = FLAG_false Then
             GetDataThread = New Threading.Thread(New Threading.ThreadStart(AddressOf GetDataThreadHandler))
             GetDataThreadContinue = FLAG_true
             GetDataThread.Start()
@@ -375,9 +378,9 @@ Public Class GetDataForm
     End Sub
 
     Private Sub GetDataForm_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
-        ' The worker thread keeps using this form's controls until its loop ends, so closing is
-        ' refused while it runs.
-        If GetDataThreadContinue Then
+        ' The worker thread keeps using this form's controls until it ends, so closing is refused
+        ' while it runs, and while a stopped loop still finishes its pass.
+        If GetDataThreadContinue Or (GetDataThread IsNot Nothing AndAlso GetDataThread.IsAlive) Then
             MsgBoxInformation("正在获取芯片数据,", "请停止后再尝试关闭!")
             e.Cancel = True
             Exit Sub

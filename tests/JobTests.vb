@@ -247,8 +247,15 @@ Public Class JobTests
             Assert.True(WaitFor(Function() Val(form.ReceivedNumLabel.Text) >= 8))
             Assert.False(form.CleanBufButton.Enabled)
             form.GetDataButtun.PerformClick()
+            ' While the stopped worker finishes its pass, closing is refused and a click starts no
+            ' second worker.
+            form.Close()
+            Assert.False(form.IsDisposed)
+            Assert.Equal(1, Answers.Shown)
+            form.GetDataButtun.PerformClick()
             Dim stopped As String = "结束..." & vbCrLf & New SP37Communicate(main.USART1).SP37ReturnStatusStr(SP37CmdMode.Switch_Normal_Mode, True) & vbCrLf
             Assert.True(WaitFor(Function() form.Log.Text.EndsWith(stopped)))
+            Assert.Equal(1, form.Log.Lines.Count(Function(line) line = "循环获取数据..."))
             Assert.True(form.CleanBufButton.Enabled)
             Assert.Equal("0000", form.ErrorNumLabel.Text)
             Assert.Equal(0, offThread)
