@@ -118,8 +118,8 @@ Public Class SP37Communicate
         Result = SP37SendCmd2Slave(cmd, readData, dataCount)
         If Result Then
             Dim i As UInt16
-            For i = 0 To dataCount - 1
-                dataStr = dataStr & Format(readData(i), "X2")
+            For i = 1 To dataCount
+                dataStr = dataStr & Format(readData(i - 1), "X2")
             Next
             Return True
         Else

@@ -141,8 +141,8 @@ Module SP37Protocol
         End If
         ' The status byte is not counted in the returned length.
         rdataCount = dataCount - 1
-        For i As UInt16 = 0 To rdataCount
-            rdata(i) = dataLine(i + 1)
+        For i As UInt16 = 1 To rdataCount
+            rdata(i - 1) = dataLine(i)
         Next
         Return True
     End Function

@@ -40,8 +40,8 @@ Public Class UpdateForm
         ' text.
         If status = True Then
             Dim num As UInt16
-            For num = 0 To dataCount - 1
-                str = str & Chr(data(num))
+            For num = 1 To dataCount
+                str = str & Chr(data(num - 1))
             Next
         Else
             str = "???? ???? ???? ????"
@@ -101,6 +101,9 @@ Public Class UpdateForm
         While brFsModule.Read(dataArry, 0, 32) > 0
             status = SP37Com.SP37WriteLineData2Slave(SP37CmdMode.WriteALineCodeToBoard, lineCount, dataArry, UpdateLog)
             If status = False Then
+                brFsModule.Close()
+                fs.Close()
+                fs.Dispose()
                 MyMsgBox.MsgBoxInformation("Error:固件更新失败")
                 Exit Sub
             End If
@@ -143,6 +146,9 @@ Public Class UpdateForm
 
             If status = False Then
                 MyTextBox.TextBoxAddLine(UpdateLog, SP37Com.SP37ReturnStatusStr("固件验证", False))
+                brFsModule.Close()
+                fs.Close()
+                fs.Dispose()
                 MyMsgBox.MsgBoxInformation("Error:固件验证失败")
                 Exit Sub
             End If
