@@ -62,13 +62,13 @@ Public Class HelpForm
     ''' 访问网址
     ''' </summary>
     Private Sub HelpLink_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles HelpLink.LinkClicked
-        MyHttp.InterviewHttp("http:\\www.studio.example")
+        MyHttp.InterviewHttp("http://www.studio.example")
     End Sub
 
     ''' <summary>
     ''' 访问淘宝网址
     ''' </summary>
     Private Sub helpLink2_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles helpLink2.LinkClicked
-        MyHttp.InterviewHttp("http:\\shop.studio.example")
+        MyHttp.InterviewHttp("http://shop.studio.example")
     End Sub
 End Class

@@ -332,11 +332,11 @@ Public Class Main
     End Sub
 
     Private Sub MyHome_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyHome.Click
-        MyHttp.InterviewHttp("http:\\www.maker-home.example")
+        MyHttp.InterviewHttp("http://www.maker-home.example")
     End Sub
 
     Private Sub Buy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Buy.Click
-        MyHttp.InterviewHttp("http:\\shop.maker-store.example")
+        MyHttp.InterviewHttp("http://shop.maker-store.example")
     End Sub
 
     Private Sub Main_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing

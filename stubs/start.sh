@@ -11,8 +11,8 @@ dotnet build "$root/SP37ProgramV40.sln" -nologo -v q
 gcc -shared -fPIC -o "$root/stubs/ptyshim.so" "$root/stubs/ptyshim.c" -ldl
 links=$(mktemp -d)
 mkdir "$links/http:"
-grep -ohE 'http:\\\\[^"]+' "$root"/src/*.vb | sort -u | while read -r address; do
-    ln -s "$root/stubs/browser" "$links/http:/${address#http:\\\\}"
+grep -ohE 'http://[^"]+' "$root"/src/*.vb | sort -u | while read -r address; do
+    ln -s "$root/stubs/browser" "$links/http:/${address#http://}"
 done
 socat PTY,link="$port",raw,echo=0 EXEC:"mono $root/stubs/BoardStandIn/bin/Debug/net48/BoardStandIn.exe $*" &
 board=$!
