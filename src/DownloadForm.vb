@@ -105,22 +105,22 @@ Public Class DownloadForm
 
         ' The last list row is taken as the candidate ID line. Column 1 holds its address and
         ' column 2 its hex data.
-        AddrStr = Me.FileListView.Items(Me.FileListView.Items.Count - 1).SubItems(1).Text
-        DataLineStr = Me.FileListView.Items(Me.FileListView.Items.Count - 1).SubItems(2).Text
+        AddrStr = Me.FileListView.Items(Me.FileListView.Items.Count - 1).SubItems(AddrsubItemPos).Text
+        DataLineStr = Me.FileListView.Items(Me.FileListView.Items.Count - 1).SubItems(LineDatasubItemPos).Text
 
 
         ' ID and tire position are only written when the last line starts at 57E0. For any other
         ' address both settings are ignored without a message.
-        If StrComp(AddrStr, "57E0") = 0 Then    '如果包含ID, 修改为指定ID格式, 烧录指定ID
+        If StrComp(AddrStr, UserIDAddrStr) = 0 Then    '如果包含ID, 修改为指定ID格式, 烧录指定ID
             If Me.IDCheckBox.GetStatus() = True Then
                 ' The Mid statement overwrites in place and never lengthens the string. A
                 ' four-character ID such as "1A2B" replaces the first four hex characters, which
                 ' are the bytes at 57E0 and 57E1.
-                Mid(DataLineStr, 1, Me.IDTextBox.Text.Length) = Me.IDTextBox.Text
+                Mid(DataLineStr, UserIDPosInTheLine, Me.IDTextBox.Text.Length) = Me.IDTextBox.Text
 
                 ' The programming loop reads data from the list, not from DataLineStr, so the edit
                 ' only reaches the chip if it is written back here.
-                Me.FileListView.Items(Me.FileListView.Items.Count - 1).SubItems(2).Text = DataLineStr      ' 正确修改已下载ListView中Data部分
+                Me.FileListView.Items(Me.FileListView.Items.Count - 1).SubItems(LineDatasubItemPos).Text = DataLineStr      ' 正确修改已下载ListView中Data部分
 
                 MyTextBox.TextBoxAddLine(Me.DownloadLog, SP37Cmd.SP37ReturnStatusStr("添加ID", True))
             End If
@@ -128,8 +128,8 @@ Public Class DownloadForm
             If Me.TirePosCheckBox.GetStatus() = True Then
                 ' Characters 5 and 6 are the third byte of the line, at 57E2. This runs after the
                 ' ID edit so that both changes land in the same string.
-                Mid(DataLineStr, 5, 2) = TirePosition.GetTirePosStr(TirePosVal)
-                Me.FileListView.Items(Me.FileListView.Items.Count - 1).SubItems(2).Text = DataLineStr
+                Mid(DataLineStr, TirePosInTheLine, TirePosStrLength) = TirePosition.GetTirePosStr(TirePosVal)
+                Me.FileListView.Items(Me.FileListView.Items.Count - 1).SubItems(LineDatasubItemPos).Text = DataLineStr
                 MyTextBox.TextBoxAddLine(Me.DownloadLog, SP37Cmd.SP37ReturnStatusStr(TirePosition.GetTirePosChStr(TirePosVal), True))
             End If
 
@@ -155,8 +155,8 @@ Public Class DownloadForm
         ' because its last row was read above.
         For ShipLinePos As UShort = 0 To Me.FileListView.Items.Count - 1
 
-            AddrStr = Me.FileListView.Items(ShipLinePos).SubItems(1).Text
-            IDCmdStr = Me.FileListView.Items(ShipLinePos).SubItems(2).Text
+            AddrStr = Me.FileListView.Items(ShipLinePos).SubItems(AddrsubItemPos).Text
+            IDCmdStr = Me.FileListView.Items(ShipLinePos).SubItems(LineDatasubItemPos).Text
 
             result = SP37Cmd.SP37WriteLineData2Slave(SP37CmdMode.Download_Line_Data, AddrStr, IDCmdStr, Me.DownloadLog)
             ' The first failed line stops the run. Rows already sent stay marked as downloaded,
@@ -165,7 +165,7 @@ Public Class DownloadForm
                 MyMsgBox.MsgBoxInformation("Error:当前数据烧录失败")
                 Exit Sub
             Else
-                Me.FileListView.Items(ShipLinePos).SubItems(0).Text = "已下载"
+                Me.FileListView.Items(ShipLinePos).SubItems(StatussubItemPos).Text = "已下载"
                 Me.FileListView.Items(ShipLinePos).ImageIndex = 1
                 Me.FileListView.Items.Item(ShipLinePos).EnsureVisible()
                 Me.FileListView.Update()                                           'Listview 控件自动更新
@@ -174,7 +174,7 @@ Public Class DownloadForm
 
         ' The CRC line is written to 5760 after every data line, even when CRC checking is off.
         ' The checkbox only controls the verify step below.
-        DataLineAddrStr = "5760"
+        DataLineAddrStr = CRCLineDataStartAddrStr
         DataLineDataStr = SP37FileToListView.FileCRCLineDataStr
         result = SP37Cmd.SP37WriteLineData2Slave(SP37CmdMode.Download_Line_Data, DataLineAddrStr, DataLineDataStr, Me.DownloadLog)
         If result = False Then

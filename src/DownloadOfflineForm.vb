@@ -110,12 +110,12 @@ Public Class DownloadOfflineForm
 
             ' The tyre position is patched only when the file's last line starts at 57E0;
             ' otherwise the option has no effect.
-            If CRCAddrStr = "57E0" Then
+            If CRCAddrStr = TirePosAddrStr Then
                 If TirePosCheckBox.GetStatus = True Then
                     ' The line data is two hex characters per byte, so characters 5-6 are the
                     ' third byte of the 57E0 row, address 57E2, as the Addr label shows. Only that
                     ' pair is replaced; the ID bytes at 57E0/57E1 keep the file's values.
-                    Mid(CRCLineDataStr, 5, 2) = TirePosition.GetTirePosStr(TirePosVal)
+                    Mid(CRCLineDataStr, TirePosInTheLine, TirePosStrLength) = TirePosition.GetTirePosStr(TirePosVal)
                     Me.FileListView.Items(Me.FileListView.Items.Count - 1).SubItems(LineDatasubItemPos).Text = CRCLineDataStr
                     MyTextBox.TextBoxAddLine(DownloadLog, sp37Tx.SP37ReturnStatusStr(TirePosition.GetTirePosChStr(TirePosVal), True))
                 End If
@@ -165,7 +165,7 @@ Public Class DownloadOfflineForm
                 Next
 
                 ' The CRC line always goes to the fixed address 5760, after every file line.
-                LineAddrStr = "5760"
+                LineAddrStr = CRCLineDataStartAddrStr
                 LineDataStr = SP37FileToListView.FileCRCLineDataStr
 
 

@@ -49,9 +49,9 @@ Public Class GetBinForm
         End If
 
         For i As UInt16 = 0 To HexFileListView.Items.Count - 1
-            ' The text of SubItems(1) is what is passed as the line address, and the read data
+            ' The text of the address sub-item is what is passed as the line address, and the read data
             ' arrives in buf.
-            result = Mysp37.SP37ReadLineDataFromSlave(SP37CmdMode.GetBinLineData, HexFileListView.Items(i).SubItems(1).Text, _
+            result = Mysp37.SP37ReadLineDataFromSlave(SP37CmdMode.GetBinLineData, HexFileListView.Items(i).SubItems(AddrsubItemPos).Text, _
                                                       buf, Lineno, GetBinLog)
 
             ' A failed read stops here, so later rows stay unread and the normal-mode command is
@@ -59,13 +59,13 @@ Public Class GetBinForm
             If result = False Then
                 Return
             End If
-            ' The line is kept as text in SubItems(2), which the save button parses back into
+            ' The line is kept as text in the line data sub-item, which the save button parses back into
             ' bytes.
-            HexFileListView.Items(i).SubItems(2).Text = Line32BytesDataChangeToStr(buf)
+            HexFileListView.Items(i).SubItems(LineDatasubItemPos).Text = Line32BytesDataChangeToStr(buf)
             ' Example: with 513 rows, row 256 gives 256*100\512 = 50 percent, and the last row
             ' gives 100.
             ProgressBarSet(GetBinProgressBar, i * 100 \ (HexFileListView.Items.Count - 1))
-            HexFileListView.Items(i).SubItems(0).Text = "已读取"
+            HexFileListView.Items(i).SubItems(StatussubItemPos).Text = "已读取"
             ' Image index 1 is "rightIco.png" in ImageList1.
             HexFileListView.Items(i).ImageIndex = 1
             HexFileListView.Items(i).EnsureVisible()
@@ -92,12 +92,12 @@ Public Class GetBinForm
             Dim FileStream = New System.IO.FileStream(FileName, System.IO.FileMode.Create, System.IO.FileAccess.Write)
             bw = New BinaryWriter(FileStream)
             ' Row data starts at byte 16384, so the loop never writes the first 16384 bytes.
-            FileStream.Position = 16384
+            FileStream.Position = SP370ADDRMIN
             For i As UInt16 = 0 To HexFileListView.Items.Count - 1
                 ' Each row fills a fresh buffer, and only its first 32 bytes are written, so the
                 ' file is 16384 + 32 * rows bytes long.
                 ReDim buf(32)
-                StrChangeToLine32BytesData(HexFileListView.Items(i).SubItems(2).Text, buf)
+                StrChangeToLine32BytesData(HexFileListView.Items(i).SubItems(LineDatasubItemPos).Text, buf)
                 bw.Write(buf, 0, 32)
                 bw.Flush()
             Next

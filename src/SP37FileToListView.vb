@@ -41,7 +41,7 @@ Module SP37FileToListView
         For i = 0 To 191
             Dim item As ListViewItem = list.Items.Add(str)
             list.Items.Item(i).ImageIndex = 0
-            item.SubItems.Add(Hex(&H4000 + 32 * i).ToString)
+            item.SubItems.Add(Hex(SP370ADDRMIN + 32 * i).ToString)
             item.SubItems.Add(GetAllZeroStr(64))
         Next
 
@@ -52,8 +52,8 @@ Module SP37FileToListView
     ''' that row and the last 4 start row 1. A record can spill into at most one following row.
     ''' </summary>
     Private Function ListViewSet(ByVal list As ListView, ByVal addr As UInt16, ByVal str As String) As Boolean
-        Dim line As UInt16 = (addr - &H4000) \ 32
-        Dim byteInTheLine As UInt16 = (addr - &H4000) Mod 32
+        Dim line As UInt16 = (addr - SP370ADDRMIN) \ 32
+        Dim byteInTheLine As UInt16 = (addr - SP370ADDRMIN) Mod 32
         Dim strLineLen As UInt16
         strLineLen = str.Length \ 2
         If (byteInTheLine + strLineLen) <= 32 Then
@@ -135,7 +135,7 @@ Module SP37FileToListView
                 Exit While
             End If
             ' Each record must lie within the 192 rows, 0x4000 to 0x57FF.
-            If hex.Address < &H4000 Or hex.Address >= &H5800 Or hex.Address + hex.ByteCount > &H5800 Then
+            If hex.Address < SP370ADDRMIN Or hex.Address >= SP370WRITEADDRMXA Or hex.Address + hex.ByteCount > SP370WRITEADDRMXA Then
                 MsgBoxInformation("Hex文件地址超限，", "请选择正确的Hex文件！")
                 msg = True
                 GoTo _label
@@ -164,14 +164,14 @@ _label:
     Private Function BinFile2ListView(ByVal list As ListView, ByVal filePath As String) As Boolean
         Dim fs As FileStream = New FileStream(filePath, FileMode.Open, FileAccess.Read)
         Dim br As BinaryReader = New BinaryReader(fs)
-        If fs.Length < &H4000 Or fs.Length > &H5800 Then
+        If fs.Length < SP370ADDRMIN Or fs.Length > SP370WRITEADDRMXA Then
             br.Close()
             fs.Close()
             fs.Dispose()
             MsgBoxInformation("Bin文件地址超限，", "请选择正确的Bin文件！")
             Return False
         End If
-        fs.Position = &H4000
+        fs.Position = SP370ADDRMIN
         Dim i As UInt16
         For i = 0 To list.Items.Count - 1
             ' Allocated fresh for each row, so bytes past the end of the file stay zero.
@@ -214,7 +214,7 @@ _label:
     Private Function FileCalCRC(ByVal list As ListView, ByRef CRCVal As UInt16, ByRef CRCLineDataStr As String) As Boolean
         CRCVal = &HFFFF
         For i As Integer = 0 To list.Items.Count - 1
-            Dim addr As String = list.Items.Item(i).SubItems(1).Text
+            Dim addr As String = list.Items.Item(i).SubItems(AddrsubItemPos).Text
             Dim lineData As String = list.Items.Item(i).SubItems(LineDatasubItemPos).Text
             If StrComp(addr, CRCLineDataStartAddrStr) <> 0 Then
                 CRCVal = CRC.CRC_CCITT16(lineData, CRCVal)

@@ -187,7 +187,7 @@ Module SP37Protocol
     Public Function SP37AddrCheckAndAline(ByVal addr As UInt32, ByRef addrAline As UInt32) As Boolean
         ' Accepts [0x4000, 0x5900), the read range, and rounds down to the start of a 32-byte row.
         ' For example, 0x4013 becomes 0x4000.
-        If (addr < &H4000) Or (addr >= &H5900) Then
+        If (addr < SP370ADDRMIN) Or (addr >= SP370READADDRMXA) Then
             MsgBoxInformation("输入的地址超限或有误,", "请重新输入!", "确保范围为[0x4000,0x5900)")
             Return False
         Else
