@@ -79,7 +79,7 @@ Public Class DownloadForm
     Private Sub StartDownButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StartDownButton.Click
 
         Dim AddrStr As String
-        Dim IDCmdStr As String
+        Dim LineDataStr As String
         Dim DataLineStr As String
 
         Dim DataLineAddrStr As String
@@ -156,9 +156,9 @@ Public Class DownloadForm
         For ShipLinePos As UShort = 0 To Me.FileListView.Items.Count - 1
 
             AddrStr = Me.FileListView.Items(ShipLinePos).SubItems(AddrsubItemPos).Text
-            IDCmdStr = Me.FileListView.Items(ShipLinePos).SubItems(LineDatasubItemPos).Text
+            LineDataStr = Me.FileListView.Items(ShipLinePos).SubItems(LineDatasubItemPos).Text
 
-            result = SP37Cmd.SP37WriteLineData2Slave(SP37CmdMode.Download_Line_Data, AddrStr, IDCmdStr, Me.DownloadLog)
+            result = SP37Cmd.SP37WriteLineData2Slave(SP37CmdMode.Download_Line_Data, AddrStr, LineDataStr, Me.DownloadLog)
             ' The first failed line stops the run. Rows already sent stay marked as downloaded,
             ' and no CRC, lock or reset follows.
             If result = False Then

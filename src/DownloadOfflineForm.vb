@@ -103,20 +103,20 @@ Public Class DownloadOfflineForm
             Exit Sub
         Else
             MyTextBox.TextBoxAddLine(DownloadLog, sp37Tx.SP37ReturnStatusStr("文件解析", checkstatus))
-            Dim CRCAddrStr, CRCLineDataStr As String
+            Dim LastLineAddrStr, LastLineDataStr As String
             Me.FileListView.Update()
-            CRCAddrStr = Me.FileListView.Items(Me.FileListView.Items.Count - 1).SubItems(AddrsubItemPos).Text
-            CRCLineDataStr = Me.FileListView.Items(Me.FileListView.Items.Count - 1).SubItems(LineDatasubItemPos).Text
+            LastLineAddrStr = Me.FileListView.Items(Me.FileListView.Items.Count - 1).SubItems(AddrsubItemPos).Text
+            LastLineDataStr = Me.FileListView.Items(Me.FileListView.Items.Count - 1).SubItems(LineDatasubItemPos).Text
 
             ' The tyre position is patched only when the file's last line starts at 57E0;
             ' otherwise the option has no effect.
-            If CRCAddrStr = TirePosAddrStr Then
+            If LastLineAddrStr = TirePosAddrStr Then
                 If TirePosCheckBox.GetStatus = True Then
                     ' The line data is two hex characters per byte, so characters 5-6 are the
                     ' third byte of the 57E0 row, address 57E2, as the Addr label shows. Only that
                     ' pair is replaced; the ID bytes at 57E0/57E1 keep the file's values.
-                    Mid(CRCLineDataStr, TirePosInTheLine, TirePosStrLength) = TirePosition.GetTirePosStr(TirePosVal)
-                    Me.FileListView.Items(Me.FileListView.Items.Count - 1).SubItems(LineDatasubItemPos).Text = CRCLineDataStr
+                    Mid(LastLineDataStr, TirePosInTheLine, TirePosStrLength) = TirePosition.GetTirePosStr(TirePosVal)
+                    Me.FileListView.Items(Me.FileListView.Items.Count - 1).SubItems(LineDatasubItemPos).Text = LastLineDataStr
                     MyTextBox.TextBoxAddLine(DownloadLog, sp37Tx.SP37ReturnStatusStr(TirePosition.GetTirePosChStr(TirePosVal), True))
                 End If
 

@@ -42,7 +42,7 @@ Module FileOpt
         End If
         Dim result As Boolean
         Dim line As String
-        Dim tt As String
+        Dim linePrefix As String
         Dim sr As StreamReader
 
         result = False
@@ -53,8 +53,8 @@ Module FileOpt
 
             line = sr.ReadLine()
             ' Example: with searchStr "AB", the line "ABC1" matches but "A" does not.
-            tt = Mid(line, 1, Len(searchStr))
-            If StrComp(tt, searchStr) = 0 Then
+            linePrefix = Mid(line, 1, Len(searchStr))
+            If StrComp(linePrefix, searchStr) = 0 Then
                 resultStr = resultStr + line + vbCrLf
                 result = True
             End If

@@ -28,9 +28,9 @@ Public Class GetBinForm
 
     Private Sub AnalysisHexButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AnalysisHexButton.Click
         Dim result As Boolean
-        Dim Lineno As UInt16
+        Dim dataCount As UInt16
         Dim buf(64) As Byte
-        Lineno = 0
+        dataCount = 0
         result = False
 
         ListViewReset(HexFileListView, "未读取")
@@ -52,7 +52,7 @@ Public Class GetBinForm
             ' The text of the address sub-item is what is passed as the line address, and the read data
             ' arrives in buf.
             result = Mysp37.SP37ReadLineDataFromSlave(SP37CmdMode.GetBinLineData, HexFileListView.Items(i).SubItems(AddrsubItemPos).Text, _
-                                                      buf, Lineno, GetBinLog)
+                                                      buf, dataCount, GetBinLog)
 
             ' A failed read stops here, so later rows stay unread and the normal-mode command is
             ' not sent.

@@ -27,25 +27,25 @@ Public Class SP37Communicate
 
     ''' <summary>
     ''' Returns True only when the send reports no error and the reply echoes this command with
-    ''' status byte 1. The reply line comes back through Error_l.
+    ''' status byte 1.
     ''' </summary>
     Public Function SP37SendCmd2Slave(ByVal cmd As SP37CmdMode) As Boolean
-        Dim Error_l As String
+        Dim replyLine As String
         Dim Result As Boolean = False
-        Dim send_data As String
+        Dim sendError As String
         Dim cmdData(64) As Byte
         Dim cmdDataLength As UInt16
-        Error_l = ""
-        send_data = ""
+        replyLine = ""
+        sendError = ""
         cmdDataLength = SP37Protocol.GetSP37CmdData(cmd, cmdData)
         '串口发送命令
-        send_data = SerialPortWriteAndWaitAskLine(UART, cmdData, cmdDataLength, Error_l)
+        sendError = SerialPortWriteAndWaitAskLine(UART, cmdData, cmdDataLength, replyLine)
         ' A non-empty result is the send error text, so the reply is not parsed.
-        If send_data <> "" Then
-            SP37ShowErrLogMsg(send_data)
+        If sendError <> "" Then
+            SP37ShowErrLogMsg(sendError)
             Return False
         End If
-        Result = SP37Protocol.SP37ReceiveCmd(Error_l, cmd)
+        Result = SP37Protocol.SP37ReceiveCmd(replyLine, cmd)
         If Result = False Then
             Return False
         Else
@@ -73,21 +73,21 @@ Public Class SP37Communicate
     ''' number.
     ''' </summary>
     Public Function SP37SendCmd2Slave(ByVal cmd As SP37CmdMode, ByRef readData() As Byte, ByRef dataCount As UInt16) As Boolean
-        Dim Error_l As String
+        Dim replyLine As String
         Dim cmdData(64) As Byte
         Dim cmdDataLength As UInt16
-        Dim send_data As String
-        Error_l = ""
-        send_data = ""
+        Dim sendError As String
+        replyLine = ""
+        sendError = ""
         cmdDataLength = SP37Protocol.GetSP37CmdData(cmd, cmdData)
 
         '串口发送命令
-        send_data = SerialPortWriteAndWaitAskLine(UART, cmdData, cmdDataLength, Error_l)
-        If send_data <> "" Then
-            SP37ShowErrLogMsg(send_data)
+        sendError = SerialPortWriteAndWaitAskLine(UART, cmdData, cmdDataLength, replyLine)
+        If sendError <> "" Then
+            SP37ShowErrLogMsg(sendError)
             Return False
         End If
-        If SP37Protocol.SP37ReceiveData(Error_l, cmd, readData, dataCount) = False Then
+        If SP37Protocol.SP37ReceiveData(replyLine, cmd, readData, dataCount) = False Then
             Return False
         Else
             Return True
@@ -129,20 +129,20 @@ Public Class SP37Communicate
     End Function
 
     Private Function SP37SendLineData2Slave(ByVal cmd As SP37CmdMode, ByVal waddr() As Byte, ByVal wdata() As Byte, ByRef rdata() As Byte, ByRef rdataCount As UInt16) As Boolean
-        Dim error_l As String
+        Dim replyLine As String
         Dim cmdData(64) As Byte
         Dim cmdDataLength As UInt16
-        Dim send_data As String
-        error_l = ""
-        send_data = ""
+        Dim sendError As String
+        replyLine = ""
+        sendError = ""
         cmdDataLength = SP37Protocol.GetSP37LineData(cmd, waddr, wdata, cmdData)
         '串口发送命令
-        send_data = SerialPortWriteAndWaitAskLine(UART, cmdData, cmdDataLength, error_l)
-        If send_data <> "" Then
-            SP37ShowErrLogMsg(send_data)
+        sendError = SerialPortWriteAndWaitAskLine(UART, cmdData, cmdDataLength, replyLine)
+        If sendError <> "" Then
+            SP37ShowErrLogMsg(sendError)
             Return False
         End If
-        If SP37Protocol.SP37ReceiveData(error_l, cmd, rdata, rdataCount) = False Then
+        If SP37Protocol.SP37ReceiveData(replyLine, cmd, rdata, rdataCount) = False Then
             Return False
         Else
             Return True

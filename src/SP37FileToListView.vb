@@ -111,41 +111,41 @@ Module SP37FileToListView
     ''' counts as an error, because ReadLine's Nothing compares equal to "".
     ''' </summary>
     Private Function HexFile2ListView(ByVal list As ListView, ByVal filePath As String) As Boolean
-        Dim msg As Boolean
+        Dim hasError As Boolean
         Dim sr As StreamReader = New StreamReader(filePath)
 
         Dim hex As HexOpt = New HexOpt
-        msg = True
+        hasError = True
         While True
             Dim str = sr.ReadLine
             Dim status As Boolean
             If str = "" Then
                 MsgBoxInformation("Hex文件未检测到结束标记，", "请选择正确的Hex文件！")
-                msg = True
-                GoTo _label
+                hasError = True
+                GoTo CloseFile
             End If
             status = hex.AnalysisALine(str)
             If status = False Then
                 MsgBoxInformation("Hex解析存在错误，", "请选择正确的Hex文件！")
-                msg = True
-                GoTo _label
+                hasError = True
+                GoTo CloseFile
             End If
             If hex.RecordType = HexRecordType.End_of_File_Record Then
-                msg = False
+                hasError = False
                 Exit While
             End If
             ' Each record must lie within the 192 rows, 0x4000 to 0x57FF.
             If hex.Address < SP370ADDRMIN Or hex.Address >= SP370WRITEADDRMXA Or hex.Address + hex.ByteCount > SP370WRITEADDRMXA Then
                 MsgBoxInformation("Hex文件地址超限，", "请选择正确的Hex文件！")
-                msg = True
-                GoTo _label
+                hasError = True
+                GoTo CloseFile
             End If
             ListViewSet(list, hex.Address, hex.DataStr)
         End While
-_label:
+CloseFile:
         sr.Close()
         ' Any error clears the whole list, so no partial image is left.
-        If msg = True Then
+        If hasError = True Then
             list.Items.Clear()
             Return False
         Else

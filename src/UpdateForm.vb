@@ -122,9 +122,9 @@ Public Class UpdateForm
         End While
         MyTextBox.TextBoxAddLine(UpdateLog, SP37Com.SP37ReturnStatusStr("固件更新", True))
 
-        Dim tmpStr As String
+        Dim lineAddrStr As String
         Dim num1 As UInt16
-        Dim dataArry1(32) As Byte
+        Dim readArry(32) As Byte
         Dim dataNum As UInt16
         MyTextBox.TextBoxAddLine(UpdateLog, SP37Com.SP37ReturnStatusStr("开始验证固件", True))
         ' Rewind to the same header offset so verification reads exactly the lines that were
@@ -132,14 +132,14 @@ Public Class UpdateForm
         fs.Position = 32
         lineCount = 0
         While brFsModule.Read(dataArry, 0, 32) > 0
-            tmpStr = Format(lineCount, "X4")
+            lineAddrStr = Format(lineCount, "X4")
 
-            status = SP37Com.SP37ReadLineDataFromSlave(SP37CmdMode.ReadALineCodeFromBoard, tmpStr, dataArry1, dataNum, UpdateLog)
+            status = SP37Com.SP37ReadLineDataFromSlave(SP37CmdMode.ReadALineCodeFromBoard, lineAddrStr, readArry, dataNum, UpdateLog)
 
             ' Any differing byte fails the line even when the read reported success. The
             ' zero-filled tail of a short last line is compared too.
             For num1 = 0 To 31
-                If dataArry(num1) <> dataArry1(num1) Then
+                If dataArry(num1) <> readArry(num1) Then
                     status = False
                 End If
             Next
@@ -161,7 +161,7 @@ Public Class UpdateForm
             ' from the previous line.
             For num1 = 0 To 31
                 dataArry(num1) = 0
-                dataArry1(num1) = 0
+                readArry(num1) = 0
             Next
         End While
         MyTextBox.TextBoxAddLine(UpdateLog, SP37Com.SP37ReturnStatusStr("固件验证", True))
