@@ -33,7 +33,7 @@ Module CRC
 
             ' Each word goes into the high byte with the low byte set to &HFF before folding into
             ' the register.
-            DataTemp = ((CType(CRC(i), UInt16) << 8) Or &HFF) Xor DataTemp
+            DataTemp = ((CRC(i) << 8) Or &HFF) Xor DataTemp
 
             For j = 0 To 7
 

@@ -1,7 +1,4 @@
-Imports SP37ProgramV4._0.SP37CmdMode
-Imports SP37ProgramV4._0.SP37Communicate
 Imports System.IO
-Imports System.Runtime.InteropServices
 
 Public Class GetBinForm
 

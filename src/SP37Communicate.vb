@@ -31,7 +31,6 @@ Public Class SP37Communicate
     ''' </summary>
     Public Function SP37SendCmd2Slave(ByVal cmd As SP37CmdMode) As Boolean
         Dim replyLine As String
-        Dim Result As Boolean = False
         Dim sendError As String
         Dim cmdData(64) As Byte
         Dim cmdDataLength As UInt16
@@ -45,12 +44,7 @@ Public Class SP37Communicate
             SP37ShowErrLogMsg(sendError)
             Return False
         End If
-        Result = SP37Protocol.SP37ReceiveCmd(replyLine, cmd)
-        If Result = False Then
-            Return False
-        Else
-            Return True
-        End If
+        Return SP37Protocol.SP37ReceiveCmd(replyLine, cmd)
 
     End Function
 
@@ -61,11 +55,7 @@ Public Class SP37Communicate
         Dim Result As Boolean = False
         Result = SP37SendCmd2Slave(cmd)
         TextBoxAddLine(textBox, SP37ReturnStatusStr(cmd, Result))
-        If Result = True Then
-            Return True
-        Else
-            Return False
-        End If
+        Return Result
     End Function
 
     ''' <summary>
@@ -87,11 +77,7 @@ Public Class SP37Communicate
             SP37ShowErrLogMsg(sendError)
             Return False
         End If
-        If SP37Protocol.SP37ReceiveData(replyLine, cmd, readData, dataCount) = False Then
-            Return False
-        Else
-            Return True
-        End If
+        Return SP37Protocol.SP37ReceiveData(replyLine, cmd, readData, dataCount)
 
     End Function
 
@@ -100,11 +86,7 @@ Public Class SP37Communicate
 
         Result = SP37SendCmd2Slave(cmd, readData, dataCount)
         TextBoxAddLine(textBox, SP37ReturnStatusStr(cmd, Result))
-        If Result = True Then
-            Return True
-        Else
-            Return False
-        End If
+        Return Result
     End Function
 
     ''' <summary>
@@ -142,11 +124,7 @@ Public Class SP37Communicate
             SP37ShowErrLogMsg(sendError)
             Return False
         End If
-        If SP37Protocol.SP37ReceiveData(replyLine, cmd, rdata, rdataCount) = False Then
-            Return False
-        Else
-            Return True
-        End If
+        Return SP37Protocol.SP37ReceiveData(replyLine, cmd, rdata, rdataCount)
     End Function
 
     ''' <summary>
@@ -205,16 +183,10 @@ Public Class SP37Communicate
     ''' daddr is never assigned, so the address bytes are sent as 0x00 0x00.
     ''' </summary>
     Public Function SP37WriteLineData2Slave(ByVal cmd As SP37CmdMode, ByVal wdata() As Byte) As Boolean
-        Dim Result As Boolean = False
         Dim daddr(2) As Byte
         Dim readData(64) As Byte
         Dim dataCount As UInt16
-        Result = SP37SendLineData2Slave(cmd, daddr, wdata, readData, dataCount)
-        If Result = True Then
-            Return True
-        Else
-            Return False
-        End If
+        Return SP37SendLineData2Slave(cmd, daddr, wdata, readData, dataCount)
     End Function
 
     ''' <summary>

@@ -35,7 +35,7 @@ Module SP37DataConver
 
     Private Function Byte2Int16(ByVal data() As Byte) As Int16
         Dim l_data As Int32
-        l_data = CInt(data(0)) * 256 + data(1)
+        l_data = data(0) * 256 + data(1)
         Return LongData2int16(l_data)
     End Function
 
@@ -45,7 +45,7 @@ Module SP37DataConver
     Private Function LongData2int16(ByVal data As Int32) As Int16
         Dim l_data As Int32
         If data >= 32768 Then
-            l_data = CInt(data) - &H10000
+            l_data = data - &H10000
         Else
             l_data = data
         End If

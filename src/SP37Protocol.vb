@@ -13,9 +13,7 @@ Module SP37Protocol
     ''' </summary>
     Public Function GetSP37CmdData(ByVal cmd As SP37CmdMode, ByRef result() As Byte) As UInt16
         Dim LineData(64) As Byte
-        Dim dataLength As UInt16
-        dataLength = SP37DataCombine(cmd, LineData, result)
-        Return dataLength
+        Return SP37DataCombine(cmd, LineData, result)
     End Function
     ''' <summary>
     ''' The payload is 2 address bytes followed by 32 data bytes, so data needs at least 32 entries.
@@ -23,15 +21,13 @@ Module SP37Protocol
     Public Function GetSP37LineData(ByVal cmd As SP37CmdMode, ByVal addr() As Byte, ByVal data() As Byte, _
                                 ByRef result() As Byte) As UInt16
         Dim LineData(2 + 32) As Byte
-        Dim dataLength As UInt16
         LineData(0) = addr(0)
         LineData(1) = addr(1)
         Dim i As UInt16
         For i = 0 To 32 - 1
             LineData(i + 2) = data(i)
         Next
-        dataLength = SP37DataCombine(cmd, LineData, result)
-        Return dataLength
+        Return SP37DataCombine(cmd, LineData, result)
     End Function
 
     ''' <summary>
@@ -154,7 +150,6 @@ Module SP37Protocol
     Private Function SP37DealReceiveStr(ByVal str As String, ByVal mode As SP37CmdMode, ByRef data() As Byte, _
                               ByRef dataCount As UInt16) As Boolean '将字符串转化为对应的，除开头的两个 "AT", "CMD" 控制字符的data
         Dim ModeIn As UInt16
-        Dim CharLength As UInt16
         ' Nine characters is the shortest reply that still carries the status byte.
         If str.Length < 9 Then
             Return False
@@ -167,7 +162,6 @@ Module SP37Protocol
             Return False
         End If
         dataCount = (str.Length - 3 - 2 - 2) \ 2
-        CharLength = str.Length - 1
         For i As UInt16 = 0 To dataCount - 1
             data(i) = str2hexNoCal(Mid(str, 6 + 2 * i, 2))
         Next

@@ -25,12 +25,12 @@ Module Usart
 
     Public Function SerialPort_Open(ByVal SerialPort As IO.Ports.SerialPort, ByVal Log As TextBox) As Boolean
         ' The port name comes from the main form's selection, not from the SerialPort passed in.
-        If SP37ProgramV4._0.Main.Port.Text = "" Then
+        If Main.Port.Text = "" Then
             MyTextBox.TextBoxAddLine(Log, "请选择正确的串口号...")
             Return False
         End If
 
-        SerialPort.PortName = SP37ProgramV4._0.Main.Port.Text     'port
+        SerialPort.PortName = Main.Port.Text     'port
         ' 115200 baud, 8 data bits, no parity, 1 stop bit; the board must use the same settings.
         SerialPort.BaudRate = 115200                        'BaudRate
         SerialPort.DataBits = 8                             'DataBits 
