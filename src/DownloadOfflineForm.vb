@@ -1,12 +1,5 @@
 Public Class DownloadOfflineForm
 
-    ''' <summary>
-    ''' These are the sub-item indexes of each list row: status, address, line data.
-    ''' </summary>
-    Private Const StatussubItemPos As UShort = 0
-    Private Const AddrsubItemPos As UShort = 1
-    Private Const LineDatasubItemPos As UShort = 2
-
     Private ResetCheckBox As MyCheckBox
     Private CRCCheckBox As MyCheckBox
     Private LockCheckBox As MyCheckBox
@@ -372,9 +365,5 @@ Public Class DownloadOfflineForm
 
     Private Sub RBRadioButton_Click(sender As System.Object, e As System.EventArgs) Handles RBRadioButton.Click
         TirePosVal = TirePosition.TirePosVal_E.TirePosRBVal
-    End Sub
-
-    Private Sub FilePathButton_Click(sender As System.Object, e As System.EventArgs) Handles AnalysisFileButton.Click
-
     End Sub
 End Class

@@ -8,7 +8,7 @@ Public Class GetDataForm
 
     Private Sub GetDataForm_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' GetDataThreadHandler hands every change to this form's controls to the form's own thread
-        ' through Invoke, as Mono's Windows Forms and libgdiplus need; the check stays off as before.
+        ' through Invoke, as Mono's Windows Forms and libgdiplus need; the check itself stays off.
         CheckForIllegalCrossThreadCalls = False
         Me.Icon = getdataIco
         FormInit(Me)

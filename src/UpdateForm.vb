@@ -190,7 +190,7 @@ Public Class UpdateForm
             Return False
         End If
 
-        Dim fileNum As UInt16
+        Dim num As UInt16
         Dim dataArry(32) As Byte
         Dim fs As FileStream = New FileStream(filePath, FileMode.Open, FileAccess.Read)
         Dim brFsModule As BinaryReader = New BinaryReader(fs)
@@ -208,8 +208,8 @@ Public Class UpdateForm
 
         ' A file shorter than the symbol leaves zeros in the buffer, which are then compared
         ' against the symbol bytes.
-        For fileNum = 0 To UBound(UPDATE_FILE_SYMBOL)
-            If dataArry(fileNum) <> UPDATE_FILE_SYMBOL(fileNum) Then
+        For num = 0 To UBound(UPDATE_FILE_SYMBOL)
+            If dataArry(num) <> UPDATE_FILE_SYMBOL(num) Then
                 brFsModule.Close()
                 fs.Close()
                 fs.Dispose()
