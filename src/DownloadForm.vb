@@ -80,7 +80,7 @@ Public Class DownloadForm
 
         Dim AddrStr As String
         Dim LineDataStr As String
-        Dim DataLineStr As String
+        Dim LastLineDataStr As String
 
         Dim DataLineAddrStr As String
         Dim DataLineDataStr As String
@@ -106,7 +106,7 @@ Public Class DownloadForm
         ' The last list row is taken as the candidate ID line. Column 1 holds its address and
         ' column 2 its hex data.
         AddrStr = Me.FileListView.Items(Me.FileListView.Items.Count - 1).SubItems(AddrsubItemPos).Text
-        DataLineStr = Me.FileListView.Items(Me.FileListView.Items.Count - 1).SubItems(LineDatasubItemPos).Text
+        LastLineDataStr = Me.FileListView.Items(Me.FileListView.Items.Count - 1).SubItems(LineDatasubItemPos).Text
 
 
         ' ID and tire position are only written when the last line starts at 57E0. For any other
@@ -116,11 +116,11 @@ Public Class DownloadForm
                 ' The Mid statement overwrites in place and never lengthens the string. A
                 ' four-character ID such as "1A2B" replaces the first four hex characters, which
                 ' are the bytes at 57E0 and 57E1.
-                Mid(DataLineStr, UserIDPosInTheLine, Me.IDTextBox.Text.Length) = Me.IDTextBox.Text
+                Mid(LastLineDataStr, UserIDPosInTheLine, Me.IDTextBox.Text.Length) = Me.IDTextBox.Text
 
-                ' The programming loop reads data from the list, not from DataLineStr, so the edit
+                ' The programming loop reads data from the list, not from LastLineDataStr, so the edit
                 ' only reaches the chip if it is written back here.
-                Me.FileListView.Items(Me.FileListView.Items.Count - 1).SubItems(LineDatasubItemPos).Text = DataLineStr      ' 正确修改已下载ListView中Data部分
+                Me.FileListView.Items(Me.FileListView.Items.Count - 1).SubItems(LineDatasubItemPos).Text = LastLineDataStr      ' 正确修改已下载ListView中Data部分
 
                 MyTextBox.TextBoxAddLine(Me.DownloadLog, SP37Cmd.SP37ReturnStatusStr("添加ID", True))
             End If
@@ -128,8 +128,8 @@ Public Class DownloadForm
             If Me.TirePosCheckBox.GetStatus() = True Then
                 ' Characters 5 and 6 are the third byte of the line, at 57E2. This runs after the
                 ' ID edit so that both changes land in the same string.
-                Mid(DataLineStr, TirePosInTheLine, TirePosStrLength) = TirePosition.GetTirePosStr(TirePosVal)
-                Me.FileListView.Items(Me.FileListView.Items.Count - 1).SubItems(LineDatasubItemPos).Text = DataLineStr
+                Mid(LastLineDataStr, TirePosInTheLine, TirePosStrLength) = TirePosition.GetTirePosStr(TirePosVal)
+                Me.FileListView.Items(Me.FileListView.Items.Count - 1).SubItems(LineDatasubItemPos).Text = LastLineDataStr
                 MyTextBox.TextBoxAddLine(Me.DownloadLog, SP37Cmd.SP37ReturnStatusStr(TirePosition.GetTirePosChStr(TirePosVal), True))
             End If
 

@@ -92,16 +92,16 @@ Public Class UpdateForm
         '发送 写入一行数据指令
         MyTextBox.TextBoxAddLine(UpdateLog, SP37Com.SP37ReturnStatusStr("开始更新固件", True))
         Dim fs As FileStream = New FileStream(fileName, FileMode.Open, FileAccess.Read)
-        Dim brFsModule As BinaryReader = New BinaryReader(fs)
+        Dim br As BinaryReader = New BinaryReader(fs)
         Dim dataArry(32) As Byte
         Dim lineCount As UInt16 = 0
         fs.Position = 32
         ' The last read may return fewer than 32 bytes. The rest of that line stays zero because
         ' the buffer is cleared after every line.
-        While brFsModule.Read(dataArry, 0, 32) > 0
+        While br.Read(dataArry, 0, 32) > 0
             status = SP37Com.SP37WriteLineData2Slave(SP37CmdMode.WriteALineCodeToBoard, lineCount, dataArry, UpdateLog)
             If status = False Then
-                brFsModule.Close()
+                br.Close()
                 fs.Close()
                 fs.Dispose()
                 MyMsgBox.MsgBoxInformation("Error:固件更新失败")
@@ -131,7 +131,7 @@ Public Class UpdateForm
         ' written.
         fs.Position = 32
         lineCount = 0
-        While brFsModule.Read(dataArry, 0, 32) > 0
+        While br.Read(dataArry, 0, 32) > 0
             lineAddrStr = Format(lineCount, "X4")
 
             status = SP37Com.SP37ReadLineDataFromSlave(SP37CmdMode.ReadALineCodeFromBoard, lineAddrStr, readArry, dataNum, UpdateLog)
@@ -146,7 +146,7 @@ Public Class UpdateForm
 
             If status = False Then
                 MyTextBox.TextBoxAddLine(UpdateLog, SP37Com.SP37ReturnStatusStr("固件验证", False))
-                brFsModule.Close()
+                br.Close()
                 fs.Close()
                 fs.Dispose()
                 MyMsgBox.MsgBoxInformation("Error:固件验证失败")
@@ -175,7 +175,7 @@ Public Class UpdateForm
         MyTextBox.TextBoxAddLine(UpdateLog, "******************************")
 
         'end and close 
-        brFsModule.Close()
+        br.Close()
         fs.Close()
         fs.Dispose()
     End Sub
@@ -193,10 +193,10 @@ Public Class UpdateForm
         Dim num As UInt16
         Dim dataArry(32) As Byte
         Dim fs As FileStream = New FileStream(filePath, FileMode.Open, FileAccess.Read)
-        Dim brFsModule As BinaryReader = New BinaryReader(fs)
+        Dim br As BinaryReader = New BinaryReader(fs)
 
         If fs.Length > UPDATECODESIZE + 32 Then
-            brFsModule.Close()
+            br.Close()
             fs.Close()
             fs.Dispose()
             MyMsgBox.MsgBoxInformation("固件Bin文件地址超限，", "请选择正确的Bin文件！")
@@ -204,13 +204,13 @@ Public Class UpdateForm
         End If
 
         fs.Position = 0
-        brFsModule.Read(dataArry, 0, 32)
+        br.Read(dataArry, 0, 32)
 
         ' A file shorter than the symbol leaves zeros in the buffer, which are then compared
         ' against the symbol bytes.
         For num = 0 To UBound(UPDATE_FILE_SYMBOL)
             If dataArry(num) <> UPDATE_FILE_SYMBOL(num) Then
-                brFsModule.Close()
+                br.Close()
                 fs.Close()
                 fs.Dispose()
                 MyMsgBox.MsgBoxInformation("固件Bin文件验证失败，", "请选择正确的Bin文件！")
@@ -218,7 +218,7 @@ Public Class UpdateForm
             End If
         Next
 
-        brFsModule.Close()
+        br.Close()
         fs.Close()
         fs.Dispose()
         Return True
