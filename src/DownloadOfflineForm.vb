@@ -239,7 +239,7 @@ Public Class DownloadOfflineForm
             MsgBox(ex.Message)
             tempUint = 1
         End Try
-        If CLng(tempUint) < 1 Or CLng(tempUint) > 600000 Then
+        If tempUint < 1 Or tempUint > 600000 Then
             MyMsgBox.MsgBoxInformation("烧录次数超出范围", "请确保范围[0-600000]")
             tempUint = 1
         End If

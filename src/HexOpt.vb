@@ -25,7 +25,7 @@ Public Class HexOpt
         If CheckALineData(strLine) = False Then Return False
         ByteCount = DataConver.str2hexNoCal(Mid(strLine, ByteCountPos, 2))
         If ByteCount > Data.Length Then Return False
-        If strLine.Length < HexStrLengthMin + CInt(ByteCount) * 2 Then Return False
+        If strLine.Length < HexStrLengthMin + ByteCount * 2 Then Return False
         Address = DataConver.str2hexNoCal(Mid(strLine, AddressPos, 4))
         RecordType = DataConver.str2hexNoCal(Mid(strLine, RecordTypePos, 2))
         DataStr = Mid(strLine, DataPos, ByteCount * 2)

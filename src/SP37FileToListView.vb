@@ -41,7 +41,7 @@ Module SP37FileToListView
         For i = 0 To 191
             Dim item As ListViewItem = list.Items.Add(str)
             list.Items.Item(i).ImageIndex = 0
-            item.SubItems.Add(Hex(SP370ADDRMIN + 32 * i).ToString)
+            item.SubItems.Add(Hex(SP370ADDRMIN + 32 * i))
             item.SubItems.Add(GetAllZeroStr(64))
         Next
 
